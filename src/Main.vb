@@ -249,6 +249,7 @@ Partial Public Class Main
 
             Dim schemaTable As DataTable
             schemaTable = cn.GetOleDbSchemaTable(Data.OleDb.OleDbSchemaGuid.Tables, restrictions)
+            cmbTable.Items.Clear()
             For Each dr As DataRow In schemaTable.Rows
                 cmbTable.Items.Add(dr("TABLE_NAME").ToString())
             Next
