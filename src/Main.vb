@@ -611,13 +611,13 @@ Retry:
     Private Sub NewSitemapToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewSitemapToolStripMenuItem.Click
         Try
             filename = ""
-            changed = False
             ResetBoxes()
             cmbTable.Items.Clear()
             lstPages.Items.Clear()
             grpSitemap.Visible = False
             txtCS.Text = ""
             txtSite.Text = ""
+            changed = False
             Me.Text = "Dynamic Sitemap Admin - [New]"
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
