@@ -109,14 +109,14 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub ClosingWithUnsavedChangesAsksToSave()
+    Public Sub ExitAndClosingWithUnsavedChangesAskToSave()
         Dim folder As String = NewFolder()
         Using form As Main = ShowMain()
             form.txtSite.Text = "http://www.example.com/"
-            Assert.Equal({"Unsaved Changes"}, Answering(AddressOf form.Close, Click("Cancel")))
+            Assert.Equal({"Unsaved Changes"}, Answering(AddressOf form.ExitToolStripMenuItem.PerformClick, Click("Cancel")))
             Assert.True(form.Visible)
 
-            ' Yes saves, through Save As.
+            ' Closing asks too; Yes saves, through Save As.
             Dim file As String = IO.Path.Combine(folder, "site.dsa")
             Answering(AddressOf form.Close, Click("Yes"), SaveAs(file))
             Assert.False(form.Visible)
