@@ -282,6 +282,7 @@ Partial Public Class Main
         Dim pageType As String
 
         Dim gen_file As String = txtOutput.Text
+        Dim tw As XmlTextWriter = Nothing
 
         Try
             If Not System.IO.Directory.Exists(gen_file) Then System.IO.Directory.CreateDirectory(gen_file)
@@ -300,7 +301,7 @@ Partial Public Class Main
             Next
 
             'write the start of the document
-            Dim tw As XmlTextWriter = New XmlTextWriter(System.IO.Path.Combine(gen_file, "sitemap" & thisFile & ".xml"), Nothing)
+            tw = New XmlTextWriter(System.IO.Path.Combine(gen_file, "sitemap" & thisFile & ".xml"), Nothing)
 
             WriteStartDoc(tw)
 
@@ -423,6 +424,9 @@ Partial Public Class Main
             iw.Close()
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            If tw IsNot Nothing Then tw.Close()
         End Try
     End Sub
 

@@ -53,6 +53,18 @@ Public Class GenerateTests
     End Sub
 
     <Fact>
+    Public Sub GenerationStoppedByANullValueLetsGoOfTheFileAndTheDatabase()
+        Using form As Main = ShowMain()
+            FillSite(form, MakeDatabase(folder, "CREATE TABLE Items (Code TEXT)", "INSERT INTO Items VALUES ('a'), (NULL)"), folder)
+            form.ConnectDB()
+            AddPage(form, "item/@FLD", "Items", "Code")
+            Assert.Equal({"Error"}, Answering(AddressOf form.cmdGen.PerformClick))
+            Assert.Contains("<urlset", File.ReadAllText(Path.Combine(folder, "sitemap1.xml")))
+            MakeDatabase(folder, "UPDATE Items SET Code = 'b' WHERE Code IS NULL")
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub UnregisteredGenerationStopsAt1000Urls()
         Using form As Main = ShowMain()
             FillSite(form, MakeDatabase(folder, "CREATE TABLE Numbers (N INTEGER)",
