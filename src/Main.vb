@@ -550,7 +550,8 @@ Partial Public Class Main
             If changed Then
                 Select Case MessageBox.Show("The current sitemap definition has not been saved." & vbNewLine & vbNewLine & "Would you like to save it now?", "Unsaved Changes", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                     Case Windows.Forms.DialogResult.Yes
-                        SaveAsToolStripMenuItem_Click(sender, e)
+                        SaveToolStripMenuItem_Click(sender, e)
+                        e.Cancel = changed
                     Case Windows.Forms.DialogResult.Cancel
                         e.Cancel = True
                 End Select

@@ -110,17 +110,26 @@ Public Class MainFormTests
 
     <Fact>
     Public Sub ExitAndClosingWithUnsavedChangesAskToSave()
-        Dim folder As String = NewFolder()
+        Dim file As String = IO.Path.Combine(NewFolder(), "site.dsa")
         Using form As Main = ShowMain()
             form.txtSite.Text = "http://www.example.com/"
             Assert.Equal({"Unsaved Changes"}, Answering(AddressOf form.ExitToolStripMenuItem.PerformClick, Click("Cancel")))
             Assert.True(form.Visible)
 
-            ' Closing asks too; Yes saves, through Save As.
-            Dim file As String = IO.Path.Combine(folder, "site.dsa")
+            ' Closing asks too; Yes saves, through the save dialog, and cancelling that keeps the window.
+            Answering(AddressOf form.Close, Click("Yes"))
+            Assert.True(form.Visible)
             Answering(AddressOf form.Close, Click("Yes"), SaveAs(file))
             Assert.False(form.Visible)
             Assert.Contains("http://www.example.com/", IO.File.ReadAllText(file))
+        End Using
+
+        ' A definition that has a file is saved to it with no dialog.
+        Using form As Main = ShowMain()
+            form.LoadFile(file)
+            form.txtSite.Text = "http://www.example.org/"
+            Assert.Equal({"Unsaved Changes"}, Answering(AddressOf form.Close, Click("Yes")))
+            Assert.Contains("http://www.example.org/", IO.File.ReadAllText(file))
         End Using
     End Sub
 
